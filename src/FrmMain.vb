@@ -28,8 +28,9 @@ Public Class FrmMain
         'Reset the start time (for timing the search)
         mStartTime = Now
 
-        'Reset the semaphore as we use it to not allow two reports to go in very quickly
-        mSemaphore = New Threading.Semaphore(0, 1)
+        'Reset the semaphore as we use it to not allow two reports to go in very quickly; a wait
+        'that timed out leaves a late release, kept as a count
+        mSemaphore = New Threading.Semaphore(0, Integer.MaxValue)
 
         'Start the search in the background
         BackgroundWorker1.RunWorkerAsync(searchargs) 'done in DoWork
@@ -101,6 +102,8 @@ Public Class FrmMain
                 DirectorySearch(subdir, args, e)
             Catch exaccess As UnauthorizedAccessException
                 'Nothing to do
+            Catch exio As IO.IOException
+                'A folder that can't be read, e.g. one whose path is too long, is skipped too
             End Try
         Next
     End Sub

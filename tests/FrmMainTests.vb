@@ -5,6 +5,10 @@ Public Class FrmMainTests
 
     Private ReadOnly mRoot As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly mForm As FrmMain
+    'A chain of folders whose deepest paths pass the system's length limit
+    Private ReadOnly mChain As String = Path.Combine(mRoot, "chain")
+    Private ReadOnly mLink As String = Path.Combine(mRoot, "link")
+    Private ReadOnly mLongName As New String("a"c, 200)
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(mRoot, "sub", "deeper"))
@@ -15,6 +19,13 @@ Public Class FrmMainTests
         File.WriteAllText(Path.Combine(mRoot, "sub", "Report.Final.doc"), "")
         File.WriteAllText(Path.Combine(mRoot, "sub", "deeper", "notes.txt.bak"), "")
         File.WriteAllText(Path.Combine(mRoot, "sub", "deeper", "deep1.txt"), "")
+        'Built from the inside out, so that each move names only short paths
+        Directory.CreateDirectory(mChain)
+        For i As Integer = 1 To 22
+            Directory.Move(mChain, mLink)
+            Directory.CreateDirectory(mChain)
+            Directory.Move(mLink, Path.Combine(mChain, mLongName))
+        Next
 
         'BackgroundWorker sends its progress and completion through this context
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
@@ -61,6 +72,11 @@ Public Class FrmMainTests
         Assert.Equal({Path.Combine("sub", "Report.Final.doc")}, Search("REPORT.final.doc", False))
         Assert.Equal({Path.Combine("sub", "deeper", "notes.txt.bak")}, Search("notes*", False))
         Assert.Equal({Path.Combine("sub", "Report.Final.doc")}, Search("*FINAL*", False))
+
+        'A window too busy to take a batch for over a second, more than once
+        StartSearch("*.txt", mRoot, False)
+        Thread.Sleep(3500)
+        Assert.Equal("13 matching files search done", WaitForSearch())
     End Sub
 
     <Fact>
@@ -88,6 +104,12 @@ Public Class FrmMainTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mForm.Dispose()
+        'Unwound the same way, as the chain is too deep to delete at once
+        For i As Integer = 1 To 22
+            Directory.Move(Path.Combine(mChain, mLongName), mLink)
+            Directory.Delete(mChain)
+            Directory.Move(mLink, mChain)
+        Next
         Directory.Delete(mRoot, True)
     End Sub
 End Class
