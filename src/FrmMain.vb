@@ -179,9 +179,8 @@ Public Class FrmMain
             Dim results As ArrayList = DirectCast(e.UserState, ArrayList)
             lstResults.BeginUpdate()
 
-            For Each item As Object In results
-                Dim value As String = CStr(item)
-                lstResults.Items.Add(value)
+            For Each item As String In results
+                lstResults.Items.Add(item)
             Next
 
             lstResults.EndUpdate()
