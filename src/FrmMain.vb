@@ -114,8 +114,7 @@ Public Class FrmMain
 
         'Regular expression matching
         If args.UseRegEx Then
-            Dim m As Match = mRegEx.Match(filename)
-            Return m.Success
+            Return mRegEx.IsMatch(filename)
         End If
 
         'Simple string matching
